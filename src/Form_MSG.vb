@@ -4,8 +4,8 @@
 ''' </summary>
 Public Class Form_MSG
 
-    Private Sub Form_MSG_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        Timer1.Start()
+    Private Sub Form_MSG_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Visible Then Timer1.Start()
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick

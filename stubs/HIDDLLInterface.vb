@@ -33,11 +33,11 @@ Public Module HIDDLLInterface
     Private LastReport() As Byte
 
     ' The tracker.
-    Private Track As New List(Of Double())
+    ReadOnly Track As New List(Of Double())
     Private Seconds, RecordClock, Pending, NextRecord As Integer
     Private Values(255) As Integer
     Private SmsNumber, SmsCenter As String
-    Private Memory As New List(Of String)
+    ReadOnly Memory As New List(Of String)
 
     Private Declare Function memcpy Lib "libc" (ByRef destination As Byte, ByRef source As Byte, ByVal count As IntPtr) As IntPtr
 
