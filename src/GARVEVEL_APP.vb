@@ -263,10 +263,10 @@ Public Class GARVEVEL_APP
         Try
             If TextBox_INPUT.Text <> "" Then
                 temp_string_array = TextBox_INPUT.Lines
-                ' After AppendText(vbCrLf) the final element of Lines is empty, so UBound - 1 is
-                ' the last finished line. Text without a line break makes the index -1, and the
-                ' exception ends up in the Catch.
-                If temp_string_array(UBound(temp_string_array) - 1) <> "" Then
+                ' Only text that ends in a line break is logged: the final element of Lines is
+                ' then empty, and UBound - 1 is the last finished line. A report, shown in two
+                ' AppendText calls, is so logged once.
+                If temp_string_array(UBound(temp_string_array)) = "" AndAlso temp_string_array(UBound(temp_string_array) - 1) <> "" Then
                     sw = My.Computer.FileSystem.OpenTextFileWriter(System.IO.Directory.GetCurrentDirectory() & "\temp.log", True)
                     sw.WriteLine(temp_string_array(UBound(temp_string_array) - 1))
                     sw.Close()
@@ -360,8 +360,9 @@ Public Class GARVEVEL_APP
                         temp_string_array(i) = Trim(temp_string_array(i))
                         SaveString = SaveString & temp_string_array(i) & vbCrLf
 
-                        ' NO FIX lines go into the text file but add no point to the track.
-                        If temp_string_array(i) <> "NO FIX" Then
+                        ' NO FIX lines and the NMEA sentences of REAL TIME 2 ($...) go into the
+                        ' text file but add no point to the track.
+                        If temp_string_array(i) <> "NO FIX" And Microsoft.VisualBasic.Left(temp_string_array(i), 1) <> "$" Then
                             temp_string_array(i) = temp_string_array(i).Replace(",", ";")
                             ' This removes every lowercase m in the line, not only an altitude
                             ' suffix.
@@ -429,6 +430,9 @@ Public Class GARVEVEL_APP
                     temp_string = temp_string.Replace(".txt", ".kml")
                     temp_string = temp_string.Replace(".TXT", ".KML")
                     My.Computer.FileSystem.WriteAllText(temp_string, SaveString1, False)
+                Else
+                    RadioButton1.Checked = True
+                    Exit Sub
                 End If
 
                 ' Checking RadioButton1 clears RADIO_SAVE, which raises this handler again with
@@ -721,7 +725,10 @@ Public Class GARVEVEL_APP
 
     Private Sub Button_APLLY_SETTINGS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_APLLY_SETTINGS.Click
 
-        ' APPLY does not check the connection colour before it starts sending.
+        If Button_BREO_M.BackColor <> Color.Green Then
+            MsgBox("USB NOT CONNECTED", MsgBoxStyle.Exclamation, "MESSAGE")
+            Exit Sub
+        End If
         read_bt = True
         TextBox_INPUT.AppendText("'APPLY" & vbCrLf)
         Threading.Thread.Sleep(200)
@@ -750,8 +757,7 @@ Public Class GARVEVEL_APP
                 PRIMARY_BYTE0 = &H6
             End If
         Else
-            ' Returning here, or at any later validation message, leaves every setting sent before
-            ' that point already written to the device. The remaining ones are not sent.
+            ' Every validation message returns before the first setting is sent.
             If MsgBox("SELECT OUTPUT1 FIRE MODE", MsgBoxStyle.Exclamation, "MESSAGE") = MsgBoxResult.Ok Then
 
                 Exit Sub
@@ -867,6 +873,28 @@ Public Class GARVEVEL_APP
                 End If
             End If
         End If
+
+        ' The frequency, the memory interval and the radius are checked here too, so that a wrong
+        ' value leaves the device as it was.
+        Try
+            temp_uint = TextBox_SMS_FRQ.Text
+        Catch ex As Exception
+            read_bt = False
+            MsgBox("ENTER SMS FREQUENCY", MsgBoxStyle.Exclamation, "MESSAGE")
+            Exit Sub
+        End Try
+        If ComboBox_MEM.SelectedIndex < 0 Then
+            read_bt = False
+            MsgBox("SELECT MEMORY RECORD INTERVAL", MsgBoxStyle.Exclamation, "MESSAGE")
+            Exit Sub
+        End If
+        Try
+            temp_uint = TextBox_RADIUS.Text
+        Catch ex As Exception
+            read_bt = False
+            MsgBox("ENTER BORDER RADIUS", MsgBoxStyle.Exclamation, "MESSAGE")
+            Exit Sub
+        End Try
 
         ' From here every setting goes out as two reports: a command byte, a 120 ms pause, then
         ' the value byte. After that the code waits for one reply. The order below is 11, 12, 13,
@@ -1126,8 +1154,8 @@ Public Class GARVEVEL_APP
         End If
 
         If TextBox_SMS_FRQ.Text <> "" Then
-            ' The text converts implicitly to UInteger, so non-numeric or negative input throws
-            ' here. Only the two low bytes are sent. For example, 300 gives bytes 44 and 1 (1 ×
+            ' The text converts implicitly to UInteger; it was checked above. Only the two low
+            ' bytes are sent. For example, 300 gives bytes 44 and 1 (1 ×
             ' 256 + 44), while 70000 would arrive as 4464 because its third byte is dropped.
             temp_uint = TextBox_SMS_FRQ.Text
             ' BitConverter uses the machine's byte order; on little-endian Windows bytes(0) is the
@@ -1172,8 +1200,6 @@ Public Class GARVEVEL_APP
 
             Threading.Thread.Sleep(120)
         Else
-            ' Output, flag and mode settings have already been sent by the time an empty frequency
-            ' is caught here.
             If MsgBox("ENTER SMS FREQUENCY", MsgBoxStyle.Exclamation, "MESSAGE") = MsgBoxResult.Ok Then
 
                 Exit Sub
@@ -1364,8 +1390,7 @@ Public Class GARVEVEL_APP
 
         If TextBox_RADIUS.Text <> "" Then
             ' The radius goes out as four bytes, low byte first, under commands 73 to 76. For
-            ' example, 1500 m = 5 × 256 + 220 gives 220, 5, 0, 0. Non-numeric or negative text
-            ' throws on the conversion.
+            ' example, 1500 m = 5 × 256 + 220 gives 220, 5, 0, 0.
             temp_uint = TextBox_RADIUS.Text
             bytes = BitConverter.GetBytes(temp_uint)
             RADIUS_B0 = bytes(0)

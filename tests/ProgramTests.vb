@@ -40,14 +40,15 @@ Public Class ProgramTests
     Public Sub SaveFile_WritesTheDataLinesAndTheTrack()
         Ui.Run(Sub(app)
                    app.TextBox_INPUT.AppendText("'S: 99" & vbCrLf & "123519,45 30.5000,-73 15.0000,120.5m" & vbCrLf &
-                                                "'S: 99" & vbCrLf & "NO FIX" & vbCrLf & "123520,-33 52.0000,151 12.0000,5.0m" & vbCrLf & "'255" & vbCrLf)
+                                                "'S: 99" & vbCrLf & "NO FIX" & vbCrLf & "123520,-33 52.0000,151 12.0000,5.0m" & vbCrLf & "'255" & vbCrLf &
+                                                "$GPGGA,123521,4530.5000,N,07315.0000,W,1,08,0.9,120.5,M,-32.0,M,,*4C" & vbCrLf)
                    Dim name As String = Path.Combine(Directory.GetCurrentDirectory(), "NAME.txt")
                    Ui.Answer("OK", name, "OK")
                    app.RadioButton_SAVE.Checked = True
                    Dim text As String = File.ReadAllText(name)
                    Assert.StartsWith("'*****", text)
                    Assert.Contains("OUTPUT DATA *****************************" & vbCrLf & "123519,45 30.5000,-73 15.0000,120.5m" & vbCrLf &
-                                   "NO FIX" & vbCrLf & "123520,-33 52.0000,151 12.0000,5.0m" & vbCrLf & "'***", text)
+                                   "NO FIX" & vbCrLf & "123520,-33 52.0000,151 12.0000,5.0m" & vbCrLf & "$GPGGA,123521,", text)
                    Assert.Contains("          -73.250000000,45.508333333,120.50" & vbCrLf & "          151.200000000,-33.866666667,5.00" & vbCrLf &
                                    "        </coordinates>", File.ReadAllText(Path.ChangeExtension(name, "kml")))
                    Assert.True(app.RadioButton1.Checked)

@@ -32,7 +32,13 @@ Public Class TrackerTests
                    Assert.Equal("GPS-GSM NOT CONNECTED", app.Button_BREO_M.Text)
                    Ui.Answer("OK")
                    app.RadioButton_REAL_TIME.Checked = True
-                   Assert.Equal({"USB NOT CONNECTED"}, Prompts)
+                   app.RadioButton_SETTINGS.Checked = True
+                   app.ComboBox_OUT1.SelectedIndex = 0
+                   app.ComboBox_OUT2.SelectedIndex = 0
+                   Ui.Answer("OK")
+                   app.Button_APLLY_SETTINGS.PerformClick()
+                   Assert.Equal({"USB NOT CONNECTED", "USB NOT CONNECTED"}, Prompts)
+                   Assert.DoesNotContain("'S:", app.TextBox_INPUT.Text)
                    File.WriteAllText(port, "1771:07EE")
                    Connect(app)
                    Assert.Equal("GPS-GSM USB CONNECTED", app.Button_BREO_M.Text)
@@ -76,16 +82,23 @@ Public Class TrackerTests
     End Sub
 
     <Fact>
-    Public Sub Apply_WithoutSmsFrequencyStopsAfterTheFlags()
+    Public Sub Apply_WithAWrongFrequencyOrRadiusSendsNothing()
         Ui.Run(Sub(app)
                    Connect(app)
                    app.RadioButton_SETTINGS.Checked = True
                    app.ComboBox_OUT1.SelectedIndex = 0
                    app.ComboBox_OUT2.SelectedIndex = 0
+                   app.ComboBox_MEM.SelectedIndex = 0
+                   app.TextBox_SMS_FRQ.Text = "abc"
+                   app.TextBox_RADIUS.Text = "1500"
                    Ui.Answer("OK")
                    app.Button_APLLY_SETTINGS.PerformClick()
-                   Assert.Equal({"ENTER SMS FREQUENCY"}, Prompts)
-                   Assert.EndsWith("'S: 83" & vbCrLf & "'S: 0" & vbCrLf & "'R: OK" & vbCrLf, app.TextBox_INPUT.Text)
+                   app.TextBox_SMS_FRQ.Text = "300"
+                   app.TextBox_RADIUS.Text = "-5"
+                   Ui.Answer("OK")
+                   app.Button_APLLY_SETTINGS.PerformClick()
+                   Assert.Equal({"ENTER SMS FREQUENCY", "ENTER BORDER RADIUS"}, Prompts)
+                   Assert.DoesNotContain("'S:", app.TextBox_INPUT.Text)
                End Sub)
     End Sub
 
