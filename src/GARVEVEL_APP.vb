@@ -67,7 +67,7 @@ Public Class GARVEVEL_APP
     Dim longitude As Double
     Dim latitude As Double
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GARVEVEL_APP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         System.Windows.Forms.Application.EnableVisualStyles()
         ' The named mutex allows only one running copy; WaitOne(0) returns at once instead of
@@ -137,7 +137,7 @@ Public Class GARVEVEL_APP
     ''' <summary>
     ''' The HID link is closed before the mutex is released.
     ''' </summary>
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub GARVEVEL_APP_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
         HIDDLLInterface.DisconnectFromHID()
         objMutex.Close()
@@ -373,8 +373,8 @@ Public Class GARVEVEL_APP
                             ' with fewer than four fields, or with fields that don't parse, throws
                             ' and stops the save.
                             CH = temp_string_array(i).Split(StringSeparators, StringSplitOptions.None)
-                            ' Double.Parse uses the en-US culture set in Form1_Load, so "." is the
-                            ' decimal separator.
+                            ' Double.Parse uses the en-US culture set in GARVEVEL_APP_Load, so "."
+                            ' is the decimal separator.
                             alt = Double.Parse(CH(3))
                             lat = CH(1)
                             lon = CH(2)

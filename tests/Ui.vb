@@ -1,7 +1,7 @@
 ''' <summary>
-''' Runs every form of the tests on one thread: Form1_Load takes a named mutex that FormClosed
-''' never releases, so a form made on another thread would end the run. Each test gets a new
-''' current directory (for temp.log) and the program's form, started as the program starts it.
+''' Runs every form of the tests on one thread: GARVEVEL_APP_Load takes a named mutex that
+''' FormClosed never releases, so a form made on another thread would end the run. Each test gets a
+''' new current directory (for temp.log) and the program's form, started as the program starts it.
 ''' </summary>
 Public Module Ui
 
