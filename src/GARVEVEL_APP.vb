@@ -1332,8 +1332,8 @@ Public Class GARVEVEL_APP
 
         Threading.Thread.Sleep(120)
 
-        ' The memory interval is checked only after both phone numbers have been sent. Index n is
-        ' sent as n, so "1 sec" is 0 and "240 sec" is 12.
+        ' The memory interval was checked before the first send. Index n is sent as n, so "1 sec"
+        ' is 0 and "240 sec" is 12.
         If ComboBox_MEM.SelectedIndex >= 0 Then
             If ComboBox_MEM.SelectedIndex = 0 Then
                 MEM_INTERVAL = 0
