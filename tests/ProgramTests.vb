@@ -1,4 +1,4 @@
-''' <summary>The jobs that need no tracker: start, temp.log, SAVE FILE and CLEAR.</summary>
+''' <summary>The operations that need no tracker: start, temp.log, SAVE FILE and CLEAR.</summary>
 Public Class ProgramTests
 
     Friend Shared Function SettingsControls(ByVal app As ALRIZA.GARVEVEL_APP) As Control()

@@ -1,4 +1,4 @@
-''' <summary>The device jobs, through the program's form with the HIDDLLInterface stand-in behind it.</summary>
+''' <summary>The device operations, through the program's form with the HIDDLLInterface stand-in behind it.</summary>
 Public Class TrackerTests
 
     ''' <summary>A track whose point i lies i minutes north of 45°: its short latitude is "45 i.0000".</summary>
